@@ -63,8 +63,7 @@ Public Class ImageListTests
         NewHome()
         Run(Sub()
                 Dim f = OpenForm1()
-                Ready(f, MakeImage("a.png", Imaging.ImageFormat.Png))
-                f.SetButton1.PerformClick()
+                ShowCanvas(f, MakeImage("a.png", Imaging.ImageFormat.Png))
                 Assert.Equal("Please close the Canvas window", Message(Sub() f.ListButton1.PerformClick()))
             End Sub)
     End Sub

@@ -146,6 +146,13 @@ Module Ui
         Pump()
     End Sub
 
+    'Ready, then Set, which opens the canvas.
+    Public Sub ShowCanvas(f As Form1, path As String)
+        Ready(f, path)
+        f.SetButton1.PerformClick()
+        Pump()
+    End Sub
+
     Public Function Snapshot(c As Control) As Bitmap
         Dim b As New Bitmap(c.Width, c.Height)
         c.DrawToBitmap(b, New Rectangle(0, 0, c.Width, c.Height))
