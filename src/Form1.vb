@@ -577,6 +577,7 @@ Public Class Form1
                     Label4.Text() = Label4.Text() + " Format: Unknown"
 
                 End If
+                sampleimageO.Dispose()
 
                 ' Timer3 recomputes this on its next tick.
                 SetButton1.Enabled = True
@@ -615,8 +616,10 @@ Public Class Form1
                 myPath = System.IO.Path.GetFullPath(ListView1.Items(ComboBox2.SelectedIndex - 1).SubItems(1).Text)
                 ' A new Bitmap is loaded on every Set, replacing the canvas image and discarding
                 ' any text drawn into the previous one.
+                Dim oldPic As Image = myPic
                 myPic = New Bitmap(myPath)
                 Form2.PictureBox2.Image = myPic
+                If oldPic IsNot Nothing Then oldPic.Dispose()
                 'Set title bar 
                 Form2.Text = "Canvas: " & myName
             Catch general_exception As Exception
@@ -626,8 +629,10 @@ Public Class Form1
             Try
                 myName = System.IO.Path.GetFileName(ListView1.Items(ComboBox2.SelectedIndex - 1).SubItems(0).Text)
                 myPath = System.IO.Path.GetFullPath(ListView1.Items(ComboBox2.SelectedIndex - 1).SubItems(1).Text)
+                Dim oldPic As Image = myPic
                 myPic = New Bitmap(myPath)
                 Form2.PictureBox2.Image = myPic
+                If oldPic IsNot Nothing Then oldPic.Dispose()
                 Form2.Text = "Canvas: " & myName
             Catch general_exception As Exception
                 MsgBox("The selected image cannot be found")
@@ -927,8 +932,10 @@ Public Class Form1
 
                 myName = System.IO.Path.GetFileName(ListView1.Items(ComboBox2.SelectedIndex - 1).SubItems(0).Text)
                 myPath = System.IO.Path.GetFullPath(ListView1.Items(ComboBox2.SelectedIndex - 1).SubItems(1).Text)
+                Dim oldPic As Image = myPic
                 myPic = New Bitmap(myPath)
                 Form2.PictureBox2.Image = myPic
+                If oldPic IsNot Nothing Then oldPic.Dispose()
                 'Set title bar 
                 Form2.Text = "Canvas: " & myName
             Catch general_exception As Exception
@@ -940,8 +947,10 @@ Public Class Form1
             Try
                 myName = System.IO.Path.GetFileName(ListView1.Items(ComboBox2.SelectedIndex - 1).SubItems(0).Text)
                 myPath = System.IO.Path.GetFullPath(ListView1.Items(ComboBox2.SelectedIndex - 1).SubItems(1).Text)
+                Dim oldPic As Image = myPic
                 myPic = New Bitmap(myPath)
                 Form2.PictureBox2.Image = myPic
+                If oldPic IsNot Nothing Then oldPic.Dispose()
                 Form2.Text = "Canvas: " & myName
             Catch general_exception As Exception
                 MsgBox("The selected image cannot be found")
