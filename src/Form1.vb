@@ -679,7 +679,7 @@ Public Class Form1
                     Form3.ImageList3.Images.Add(System.Drawing.Icon.ExtractAssociatedIcon(strPath))
                     ' The icon index is that of the image just added to ImageList3.
                     Form3.ListView3.Items.Add(System.IO.Path.GetFileName(strPath), Form3.ImageList3.Images.Count - 1)
-                    Form3.ListView3.Items(i).SubItems.Add(strPath)
+                    Form3.ListView3.Items(Form3.ListView3.Items.Count - 1).SubItems.Add(strPath)
                 Catch general_exception As Exception
                     'no  action
                 End Try
