@@ -737,7 +737,6 @@ Public Class Form1
                 ' Drawing goes into myPic itself, so the text also appears on the canvas, and each
                 ' further save adds another copy.
                 Dim g As Graphics = Graphics.FromImage(myPic)
-                Dim myFont1 As Font = New Font(ToolStripComboBox1.Text, mySize, FontStyle.Regular, GraphicsUnit.World)
                 ' The position comes from EndXBox1 and EndYBox1, which both start at "0".
                 g.DrawString(TextBox1.Text, myFont, myBrush, CInt(EndXBox1.Text), CInt(EndYBox1.Text))
                 g.Dispose()
